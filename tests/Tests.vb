@@ -1,0 +1,57 @@
+Imports System.Net
+Imports System.Net.Sockets
+Imports Plugin_ScanToEDOKA
+
+Module Tests
+    Dim bestanden As Integer
+    Dim fehlgeschlagen As Integer
+
+    Sub Main()
+        Pruefen("Crypto gibt den Text zurück", Function() DecryptText(EncryptText("Data Source=127.0.0.1", "Schluessel"), "Schluessel") = "Data Source=127.0.0.1" _
+            AndAlso EncryptText("Data Source=127.0.0.1", "Schluessel") <> "Data Source=127.0.0.1")
+        Pruefen("Crypto mit leerem Passwort lässt den Text", Function() EncryptText("abc", "") = "abc" AndAlso DecryptText("abc", "") = "abc")
+
+        ' SQL-Server-Stand-in auf einem freien Port, die Verbindungsdatei neben dem Testprogramm
+        Dim l As New TcpListener(IPAddress.Loopback, 0)
+        l.Start()
+        Dim port = CType(l.LocalEndpoint, IPEndPoint).Port
+        l.Stop()
+        Dim daten = IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "..", "..", "..", "..", "stubs", "SqlServer", "daten")
+        Dim server = Process.Start("mono", """" & AppDomain.CurrentDomain.BaseDirectory & "SqlServerStandIn.exe"" " & port & " """ & daten & """")
+        For i = 1 To 100
+            Try
+                Dim c As New TcpClient("127.0.0.1", port)
+                c.Close()
+                Exit For
+            Catch
+                Threading.Thread.Sleep(100)
+            End Try
+        Next
+        IO.File.WriteAllText(ApplicationPath() & "Connection.cfg", EncryptText("Data Source=127.0.0.1," & port & ";User ID=scan;Password=scan", "ScanKorrektur"))
+        IO.Directory.CreateDirectory("h:/tssettings/edoka")
+
+        Dim frm As New frmScanKorrektur
+        frm.Show()
+        Application.DoEvents()
+        Pruefen("die Liste hält genau die zwei Scans von Max Muster lokal", Function()
+                                                                              Dim tabelle = CType(frm.C1TrueDBGrid1.DataSource, DataSet).Tables(frm.C1TrueDBGrid1.DataMember)
+                                                                              Return tabelle.Rows.Count = 2 AndAlso tabelle.Rows(0)("ScanID") = "1" AndAlso tabelle.Rows(1)("ScanID") = "2"
+                                                                          End Function)
+        server.Kill()
+
+        Console.WriteLine(bestanden & " passed, " & fehlgeschlagen & " failed")
+        Environment.Exit(If(fehlgeschlagen = 0, 0, 1))
+    End Sub
+
+    Sub Pruefen(ByVal name As String, ByVal test As Func(Of Boolean))
+        Dim ok As Boolean
+        Try
+            ok = test()
+        Catch ex As Exception
+            Console.WriteLine(ex.ToString)
+        End Try
+        If ok Then bestanden += 1 Else fehlgeschlagen += 1
+        Console.WriteLine(If(ok, "ok    ", "FEHLER ") & name)
+    End Sub
+
+End Module
