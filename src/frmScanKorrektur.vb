@@ -36,14 +36,14 @@ Public Class frmScanKorrektur
                 End Try
             End If
 
-            With dbd.dsDaten.Tables(0).Rows(0)
+            With dbd.dsDaten.Tables(0).Rows(Me.C1TrueDBGrid1.Row)
                 'Hier wird auf Spalte "BLOB" des Datasets referenziert
                 bByte = CType(.Item("Daten"), Byte())
                 'Bestimmung der Aufzeichnungsgröße
                 lUpperBound = UBound(bByte)
 
                 'Erzeugung des File-Streams
-                w_Fstream = New IO.FileStream("h:\tssettings\edoka\tmp.pdf", IO.FileMode.OpenOrCreate, IO.FileAccess.Write)
+                w_Fstream = New IO.FileStream("h:\tssettings\edoka\tmp.pdf", IO.FileMode.Create, IO.FileAccess.Write)
                 'Schreibvorgang in den Stream
                 w_Fstream.Write(bByte, 0, CType(lUpperBound + 1, Int32))
                 'Schließen des Streams
