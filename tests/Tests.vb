@@ -2,6 +2,7 @@ Imports System.Net
 Imports System.Net.Sockets
 Imports Plugin_ScanToEDOKA
 
+' Test program: runs the tests, ends with "N passed, N failed" and exit code 1 on any failure.
 Module Tests
     Dim bestanden As Integer
     Dim fehlgeschlagen As Integer
@@ -34,22 +35,22 @@ Module Tests
         frm.Show()
         Application.DoEvents()
         Pruefen("die Liste hält genau die zwei Scans von Max Muster lokal", Function()
-                                                                              Dim tabelle = CType(frm.C1TrueDBGrid1.DataSource, DataSet).Tables(frm.C1TrueDBGrid1.DataMember)
-                                                                              Return tabelle.Rows.Count = 2 AndAlso tabelle.Rows(0)("ScanID") = "1" AndAlso tabelle.Rows(1)("ScanID") = "2"
-                                                                          End Function)
+                    Dim tabelle = CType(frm.C1TrueDBGrid1.DataSource, DataSet).Tables(frm.C1TrueDBGrid1.DataMember)
+                    Return tabelle.Rows.Count = 2 AndAlso tabelle.Rows(0)("ScanID") = "1" AndAlso tabelle.Rows(1)("ScanID") = "2"
+                End Function)
         Pruefen("der gewählte zweite Scan zeigt seinen Barcode, Partner und PDF", Function()
-                                                                                     frm.C1TrueDBGrid1.CurrentCell = frm.C1TrueDBGrid1.Rows(1).Cells(0)
-                                                                                     Return frm.txtbarcode.Text = "100002" AndAlso frm.txtnrpar00.Text = "4712" AndAlso
-                                                                                         IO.File.ReadAllBytes("h:\tssettings\edoka\tmp.pdf").SequenceEqual(IO.File.ReadAllBytes(IO.Path.Combine(daten, "scan2.pdf")))
-                                                                                 End Function)
+                    frm.C1TrueDBGrid1.CurrentCell = frm.C1TrueDBGrid1.Rows(1).Cells(0)
+                    Return frm.txtbarcode.Text = "100002" AndAlso frm.txtnrpar00.Text = "4712" AndAlso
+                        IO.File.ReadAllBytes("h:\tssettings\edoka\tmp.pdf").SequenceEqual(IO.File.ReadAllBytes(IO.Path.Combine(daten, "scan2.pdf")))
+                End Function)
         Pruefen("zurück zum ersten Scan zeigt wieder sein eigenes, kürzeres PDF", Function()
-                                                                                    frm.C1TrueDBGrid1.CurrentCell = frm.C1TrueDBGrid1.Rows(0).Cells(0)
-                                                                                    Return IO.File.ReadAllBytes("h:\tssettings\edoka\tmp.pdf").SequenceEqual(IO.File.ReadAllBytes(IO.Path.Combine(daten, "scan1.pdf")))
-                                                                                End Function)
+                    frm.C1TrueDBGrid1.CurrentCell = frm.C1TrueDBGrid1.Rows(0).Cells(0)
+                    Return IO.File.ReadAllBytes("h:\tssettings\edoka\tmp.pdf").SequenceEqual(IO.File.ReadAllBytes(IO.Path.Combine(daten, "scan1.pdf")))
+                End Function)
         Pruefen("Datei > Schliessen schliesst das Fenster", Function()
-                                                               frm.SchliessenToolStripMenuItem.PerformClick()
-                                                               Return frm.IsDisposed
-                                                           End Function)
+                    frm.SchliessenToolStripMenuItem.PerformClick()
+                    Return frm.IsDisposed
+                End Function)
         server.Kill()
 
         Console.WriteLine(bestanden & " passed, " & fehlgeschlagen & " failed")

@@ -12,6 +12,10 @@ Namespace C1.Win.C1TrueDBGrid
         Public ReadOnly Property PreviewInfo As New PreviewInfo
         Public ReadOnly Property PrintInfo As New PrintInfo
 
+        Public Sub New()
+            AllowUserToAddRows = False ' wie beim Grid: keine leere Zeile zum Anfügen
+        End Sub
+
         Public ReadOnly Property Row() As Integer
             Get
                 Return CurrentCellAddress.Y
