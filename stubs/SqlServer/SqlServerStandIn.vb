@@ -76,14 +76,20 @@ Module SqlServerStandIn
                 w.Write(CByte(spalte.Length)) : w.Write(Encoding.Unicode.GetBytes(spalte))
             Next
             Dim anzahl = 0
+            Dim benutzer = Array.IndexOf(spalten, "Benutzer")
             For Each zeile In zeilen.Skip(1)
                 Dim werte = zeile.Split(vbTab)
-                If werte(Array.IndexOf(spalten, "Benutzer")) <> parameter("@user") Then Continue For
+                If werte(benutzer) <> parameter("@user") Then Continue For
                 w.Write(CByte(&HD1))
                 For i = 0 To spalten.Length - 1
-                    Dim b = Encoding.Unicode.GetBytes(werte(i))
-                    If spalten(i) = "Daten" Then b = IO.File.ReadAllBytes(IO.Path.Combine(ordner, werte(i)))
-                    If spalten(i) = "xml" Then b = Encoding.Unicode.GetBytes(IO.File.ReadAllText(IO.Path.Combine(ordner, werte(i))))
+                    Dim b As Byte()
+                    If spalten(i) = "Daten" Then
+                        b = IO.File.ReadAllBytes(IO.Path.Combine(ordner, werte(i)))
+                    ElseIf spalten(i) = "xml" Then
+                        b = Encoding.Unicode.GetBytes(IO.File.ReadAllText(IO.Path.Combine(ordner, werte(i))))
+                    Else
+                        b = Encoding.Unicode.GetBytes(werte(i))
+                    End If
                     w.Write(CLng(b.Length)) ' PLP: Gesamtlänge, ein Stück, Ende
                     If b.Length > 0 Then w.Write(b.Length) : w.Write(b)
                     w.Write(0)
