@@ -8,7 +8,7 @@ Public Class DB
 
     Dim sql As String
 
-    Public Sub Get_Data(ByVal user As String)
+    Public Function Get_Data(ByVal user As String) As Boolean
 
         Dim cn As New SqlClient.SqlConnection(sConnectionstring)
         Dim cm As New SqlClient.SqlCommand
@@ -35,6 +35,7 @@ Public Class DB
             End Try
 
             da.Fill(dsDaten, "Daten")
+            bOK = True
 
         Catch ex As Exception
             MsgBox(ex.Message)
@@ -43,7 +44,8 @@ Public Class DB
             cm.Dispose()
         End Try
 
-    End Sub
+        Return bOK
+    End Function
 
     Public Sub Update_Daten()
 

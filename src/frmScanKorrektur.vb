@@ -7,7 +7,7 @@ Public Class frmScanKorrektur
     End Sub
 
     Private Sub frmScanKorrektur_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
-        Call dbd.Get_Data("Max Muster lokal")
+        If Not dbd.Get_Data(System.Configuration.ConfigurationManager.AppSettings("Benutzer")) Then Exit Sub
 
         Me.C1TrueDBGrid1.DataSource = dbd.dsDaten
         Me.C1TrueDBGrid1.DataMember = dbd.dsDaten.Tables(0).TableName
@@ -36,7 +36,7 @@ Public Class frmScanKorrektur
                 End Try
             End If
 
-            With dbd.dsDaten.Tables(0).Rows(Me.C1TrueDBGrid1.Row)
+            With CType(Me.BindingContext(Me.C1TrueDBGrid1.DataSource, Me.C1TrueDBGrid1.DataMember).Current, DataRowView)
                 'Hier wird auf Spalte "BLOB" des Datasets referenziert
                 bByte = CType(.Item("Daten"), Byte())
                 'Bestimmung der Aufzeichnungsgröße
@@ -67,6 +67,8 @@ Public Class frmScanKorrektur
             End With
         Catch ex As Exception
             MsgBox(ex.Message)
+        Finally
+            If Not w_Fstream Is Nothing Then w_Fstream.Close()
         End Try
     End Sub
 

@@ -17,6 +17,25 @@ Module Tests
         l.Start()
         Dim port = CType(l.LocalEndpoint, IPEndPoint).Port
         l.Stop()
+        IO.File.WriteAllText(ApplicationPath() & "Connection.cfg", EncryptText("Data Source=127.0.0.1," & port & ";User ID=scan;Password=scan", "ScanKorrektur"))
+        Pruefen("ohne Server meldet das Fenster den Fehler und bleibt leer", Function()
+                    Dim gemeldet As Boolean
+                    Dim zu As New Timer With {.Interval = 200, .Enabled = True}
+                    AddHandler zu.Tick, Sub()
+                                            For Each f In Application.OpenForms.OfType(Of Form)().Where(Function(x) Not TypeOf x Is frmScanKorrektur).ToList()
+                                                gemeldet = True
+                                                f.Close()
+                                            Next
+                                        End Sub
+                    Dim leer As New frmScanKorrektur
+                    leer.Show()
+                    zu.Stop()
+                    Dim ok = gemeldet AndAlso leer.C1TrueDBGrid1.DataSource Is Nothing
+                    leer.Close()
+                    Return ok
+                End Function)
+        SqlClient.SqlConnection.ClearAllPools()
+
         Dim daten = IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "..", "..", "..", "..", "stubs", "SqlServer", "daten")
         Dim server = Process.Start("mono", """" & AppDomain.CurrentDomain.BaseDirectory & "SqlServerStandIn.exe"" " & port & " """ & daten & """")
         For i = 1 To 100
@@ -28,24 +47,28 @@ Module Tests
                 Threading.Thread.Sleep(100)
             End Try
         Next
-        IO.File.WriteAllText(ApplicationPath() & "Connection.cfg", EncryptText("Data Source=127.0.0.1," & port & ";User ID=scan;Password=scan", "ScanKorrektur"))
         IO.Directory.CreateDirectory("h:/tssettings/edoka")
 
         Dim frm As New frmScanKorrektur
         frm.Show()
         Application.DoEvents()
-        Pruefen("die Liste hält genau die zwei Scans von Max Muster lokal", Function()
+        Pruefen("die Liste hält genau die zwei Scans des eingestellten Benutzers", Function()
                     Dim tabelle = CType(frm.C1TrueDBGrid1.DataSource, DataSet).Tables(frm.C1TrueDBGrid1.DataMember)
-                    Return tabelle.Rows.Count = 2 AndAlso tabelle.Rows(0)("ScanID") = "1" AndAlso tabelle.Rows(1)("ScanID") = "2"
+                    Return tabelle.Rows.Count = 2 AndAlso tabelle.Rows(0)("ScanID") = "3" AndAlso tabelle.Rows(1)("ScanID") = "4"
                 End Function)
         Pruefen("der gewählte zweite Scan zeigt seinen Barcode, Partner und PDF", Function()
                     frm.C1TrueDBGrid1.CurrentCell = frm.C1TrueDBGrid1.Rows(1).Cells(0)
-                    Return frm.txtbarcode.Text = "100002" AndAlso frm.txtnrpar00.Text = "4712" AndAlso
-                        IO.File.ReadAllBytes("h:\tssettings\edoka\tmp.pdf").SequenceEqual(IO.File.ReadAllBytes(IO.Path.Combine(daten, "scan2.pdf")))
+                    Return frm.txtbarcode.Text = "100004" AndAlso frm.txtnrpar00.Text = "5814" AndAlso
+                        IO.File.ReadAllBytes("h:\tssettings\edoka\tmp.pdf").SequenceEqual(IO.File.ReadAllBytes(IO.Path.Combine(daten, "scan4.pdf")))
                 End Function)
         Pruefen("zurück zum ersten Scan zeigt wieder sein eigenes, kürzeres PDF", Function()
                     frm.C1TrueDBGrid1.CurrentCell = frm.C1TrueDBGrid1.Rows(0).Cells(0)
-                    Return IO.File.ReadAllBytes("h:\tssettings\edoka\tmp.pdf").SequenceEqual(IO.File.ReadAllBytes(IO.Path.Combine(daten, "scan1.pdf")))
+                    Return IO.File.ReadAllBytes("h:\tssettings\edoka\tmp.pdf").SequenceEqual(IO.File.ReadAllBytes(IO.Path.Combine(daten, "scan3.pdf")))
+                End Function)
+        Pruefen("nach dem Sortieren zeigt der gewählte Scan seine eigenen Daten", Function()
+                    frm.C1TrueDBGrid1.Sort(frm.C1TrueDBGrid1.Columns("ScanID"), System.ComponentModel.ListSortDirection.Descending)
+                    frm.C1TrueDBGrid1.CurrentCell = frm.C1TrueDBGrid1.Rows(0).Cells(0)
+                    Return frm.txtbarcode.Text = "100004"
                 End Function)
         Pruefen("Datei > Schliessen schliesst das Fenster", Function()
                     frm.SchliessenToolStripMenuItem.PerformClick()

@@ -16,12 +16,6 @@ Namespace C1.Win.C1TrueDBGrid
             AllowUserToAddRows = False ' wie beim Grid: keine leere Zeile zum Anfügen
         End Sub
 
-        Public ReadOnly Property Row() As Integer
-            Get
-                Return CurrentCellAddress.Y
-            End Get
-        End Property
-
         Public ReadOnly Property Splits(ByVal index As Integer) As Split
             Get
                 Return New Split(Me)
