@@ -12,7 +12,6 @@ Public Class DB
 
         Dim cn As New SqlClient.SqlConnection(sConnectionstring)
         Dim cm As New SqlClient.SqlCommand
-        Dim parkto As Integer
 
         Dim bOK As Boolean = False
 
